@@ -1,0 +1,34 @@
+Imports System.ComponentModel
+
+#Disable Warning BC42105 ' Funktion erreicht nicht für alle Codepfade einen Wert
+Partial Public Class frmCombin
+    Inherits System.Windows.Forms.Form
+
+    Private _autoRedraw As Boolean
+
+    Private Sub HandleOrtIdChanged(e As Object, l As EventArgs)
+        If _autoRedraw Then
+            SetOrt(OrtID.Text)
+            ' The flag stays set for the whole redraw.
+            _isDrawing = True
+            Zeichnung()
+            _isDrawing = False
+        End If
+    End Sub
+
+    Private Sub HandleFormClosing(e As Object, l As CancelEventArgs)
+        ' Requires this window to be an MDI child of frmMain.
+        Dim parent As frmMain = MdiParent
+        parent.mnuCombin().Checked = False
+        parent.tbCombin.Pushed = False
+        parent.tbCombin.Enabled = True
+        parent.mnuCombin().Enabled = True
+        ' The data window may not be linked; clearing its back reference stops it using this
+        ' closed window.
+        If Not fHoroskop Is Nothing Then
+            fHoroskop.fCombin = Nothing
+        End If
+    End Sub
+
+End Class
+#Enable Warning BC42105 ' Funktion erreicht nicht für alle Codepfade einen Wert
