@@ -2,6 +2,7 @@ Imports System.ComponentModel
 Imports System.Data.OleDb
 Imports System.Math
 Imports Microsoft.Win32
+Imports Astrology.Chart
 
 Partial Public Class frmParameter
     Inherits System.Windows.Forms.Form
@@ -465,4 +466,183 @@ Partial Public Class frmParameter
     Friend WithEvents Label386 As System.Windows.Forms.Label
     Friend WithEvents Label387 As System.Windows.Forms.Label
     Friend WithEvents Label388 As System.Windows.Forms.Label
+
+    Private Const REGISTRY_PFAD As String = "Software\vbsweph"
+    ''' <summary>The current place, where Aktuell starts.</summary>
+    Public Shared AktOrtID As String = "1"
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.AktOrt = New System.Windows.Forms.TextBox()
+        Me.AktLand = New System.Windows.Forms.ComboBox()
+        Me.ORT_ID = New System.Windows.Forms.TextBox()
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox()
+        Me.rbTooltipMeanNode = New System.Windows.Forms.RadioButton()
+        Me.rbTooltipTrueNode = New System.Windows.Forms.RadioButton()
+        Me.CTrueLilith = New System.Windows.Forms.CheckBox()
+        Me.gbDesign4 = New System.Windows.Forms.GroupBox()
+        Me.gbDesign3 = New System.Windows.Forms.GroupBox()
+        Me.StandardAspekte = New System.Windows.Forms.Button()
+        Me.StandardPlaneten = New System.Windows.Forms.Button()
+        Me.ParaColor = New System.Windows.Forms.ColorDialog()
+        Me.Button1 = New System.Windows.Forms.Button()
+        Me.Button2 = New System.Windows.Forms.Button()
+        Me.colAspekt0 = New TextBox() : Me.colAspekt30 = New TextBox() : Me.colAspekt45 = New TextBox()
+        Me.colAspekt60 = New TextBox() : Me.colAspekt90 = New TextBox() : Me.colAspekt120 = New TextBox()
+        Me.colAspekt135 = New TextBox() : Me.colAspekt150 = New TextBox() : Me.colAspekt180 = New TextBox()
+        Me.colPlaneten0 = New TextBox() : Me.colPlaneten1 = New TextBox() : Me.colPlaneten2 = New TextBox()
+        Me.colPlaneten3 = New TextBox() : Me.colPlaneten4 = New TextBox() : Me.colPlaneten5 = New TextBox()
+        Me.colPlaneten6 = New TextBox() : Me.colPlaneten7 = New TextBox() : Me.colPlaneten8 = New TextBox()
+        Me.colPlaneten9 = New TextBox() : Me.colPlaneten10 = New TextBox() : Me.colPlaneten15 = New TextBox()
+        Me.SuspendLayout()
+        Me.Label1.SetBounds(8, 12, 110, 18)
+        Me.Label1.Text = "Aktueller Ort"
+        Me.AktOrt.SetBounds(120, 8, 120, 22)
+        Me.AktLand.SetBounds(244, 8, 120, 22)
+        Me.AktLand.Items.AddRange(Ortskatalog.Laender())
+        Me.ORT_ID.SetBounds(368, 8, 40, 22)
+        Me.ORT_ID.ReadOnly = True
+        Me.GroupBox5.SetBounds(8, 36, 400, 70)
+        Me.GroupBox5.Text = "Mondknoten und Lilith"
+        Me.rbTooltipMeanNode.SetBounds(8, 18, 130, 22)
+        Me.rbTooltipMeanNode.Text = "mittlerer Knoten"
+        Me.rbTooltipTrueNode.SetBounds(140, 18, 130, 22)
+        Me.rbTooltipTrueNode.Text = "wahrer Knoten"
+        Me.CTrueLilith.SetBounds(8, 42, 200, 22)
+        Me.CTrueLilith.Text = "wahre Lilith"
+        Me.GroupBox5.Controls.AddRange(New Control() {Me.rbTooltipMeanNode, Me.rbTooltipTrueNode, Me.CTrueLilith})
+        Me.gbDesign4.SetBounds(8, 112, 400, 112)
+        Me.gbDesign4.Text = "Farben der Aspekte"
+        Me.gbDesign3.SetBounds(8, 230, 400, 140)
+        Me.gbDesign3.Text = "Farben der Planeten"
+        Farbfelder(Me.gbDesign4, Me.StandardAspekte, AspektFelder(), ChartData.Aspektwinkel.Select(Function(w) w & "°").ToArray())
+        Farbfelder(Me.gbDesign3, Me.StandardPlaneten, PlanetenFelder(), PlanetenNummern.Select(Function(n) ChartData.Namen(n)).ToArray())
+        Me.Button1.SetBounds(228, 378, 88, 26)
+        Me.Button1.Text = "Speichern"
+        Me.Button2.SetBounds(320, 378, 88, 26)
+        Me.Button2.Text = "Abbrechen"
+        Me.Button2.DialogResult = DialogResult.Cancel
+        Me.Controls.AddRange(New Control() {Me.Label1, Me.AktOrt, Me.AktLand, Me.ORT_ID, Me.GroupBox5, Me.gbDesign4, Me.gbDesign3, Me.Button1, Me.Button2})
+        Me.AcceptButton = Me.Button1
+        Me.CancelButton = Me.Button2
+        Me.ClientSize = New System.Drawing.Size(416, 412)
+        Me.FormBorderStyle = FormBorderStyle.FixedDialog
+        Me.Name = "frmParameter"
+        Me.Text = "Einstellungen"
+        Me.ResumeLayout(False)
+    End Sub
+
+    Private Shared ReadOnly PlanetenNummern As Integer() = {0, 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 15}
+
+    Private Function AspektFelder() As TextBox()
+        Return {colAspekt0, colAspekt30, colAspekt45, colAspekt60, colAspekt90, colAspekt120, colAspekt135, colAspekt150, colAspekt180}
+    End Function
+
+    Private Function PlanetenFelder() As TextBox()
+        Return {colPlaneten0, colPlaneten1, colPlaneten2, colPlaneten3, colPlaneten4, colPlaneten5, colPlaneten6, colPlaneten7, colPlaneten8, colPlaneten9, colPlaneten10, colPlaneten15}
+    End Function
+
+    ''' <summary>Places colour boxes, named by their caption, in a group with its Standard button.</summary>
+    Private Sub Farbfelder(ByVal gruppe As GroupBox, ByVal standard As Button, ByVal felder As TextBox(), ByVal namen As String())
+        For i = 0 To felder.Length - 1
+            felder(i).SetBounds(8 + (i Mod 4) * 96, 20 + (i \ 4) * 26, 90, 22)
+            felder(i).Text = namen(i)
+            felder(i).ReadOnly = True
+            AddHandler felder(i).Click, AddressOf Farbe_Click
+            gruppe.Controls.Add(felder(i))
+        Next
+        standard.SetBounds(300, gruppe.Height - 30, 90, 24)
+        standard.Text = "Standard"
+        gruppe.Controls.Add(standard)
+    End Sub
+
+    ''' <summary>Reads the stored settings, keeping the defaults where none are stored.</summary>
+    Public Shared Sub Laden()
+        Using schluessel = Registry.CurrentUser.OpenSubKey(REGISTRY_PFAD)
+            If schluessel Is Nothing Then Return
+            AktOrtID = CStr(schluessel.GetValue("AktOrtID", AktOrtID))
+            ChartData.WahrerKnoten = CBool(schluessel.GetValue("WahrerKnoten", ChartData.WahrerKnoten))
+            ChartData.WahreLilith = CBool(schluessel.GetValue("WahreLilith", ChartData.WahreLilith))
+            For k = 0 To 8
+                Horoskopzeichnung.AspektFarben(k) = Color.FromArgb(CInt(schluessel.GetValue("colAspekt" & ChartData.Aspektwinkel(k), Horoskopzeichnung.AspektFarben(k).ToArgb())))
+            Next
+            For Each n In PlanetenNummern
+                Horoskopzeichnung.PlanetenFarben(n) = Color.FromArgb(CInt(schluessel.GetValue("colPlaneten" & n, Horoskopzeichnung.PlanetenFarben(n).ToArgb())))
+            Next
+        End Using
+    End Sub
+
+    Public Shared Sub Speichern()
+        Using schluessel = Registry.CurrentUser.CreateSubKey(REGISTRY_PFAD)
+            schluessel.SetValue("AktOrtID", AktOrtID)
+            schluessel.SetValue("WahrerKnoten", ChartData.WahrerKnoten.ToString())
+            schluessel.SetValue("WahreLilith", ChartData.WahreLilith.ToString())
+            For k = 0 To 8
+                schluessel.SetValue("colAspekt" & ChartData.Aspektwinkel(k), Horoskopzeichnung.AspektFarben(k).ToArgb())
+            Next
+            For Each n In PlanetenNummern
+                schluessel.SetValue("colPlaneten" & n, Horoskopzeichnung.PlanetenFarben(n).ToArgb())
+            Next
+        End Using
+    End Sub
+
+    Private Sub frmParameter_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Dim ort = Ortskatalog.NachID(AktOrtID)
+        AktOrt.Text = ort.Name
+        AktLand.Text = ort.Land
+        ORT_ID.Text = ort.ID
+        rbTooltipTrueNode.Checked = ChartData.WahrerKnoten
+        rbTooltipMeanNode.Checked = Not ChartData.WahrerKnoten
+        CTrueLilith.Checked = ChartData.WahreLilith
+        Farben(AspektFelder(), Horoskopzeichnung.AspektFarben, Enumerable.Range(0, 9).ToArray())
+        Farben(PlanetenFelder(), Horoskopzeichnung.PlanetenFarben, PlanetenNummern)
+    End Sub
+
+    Private Shared Sub Farben(ByVal felder As TextBox(), ByVal farben As Color(), ByVal nummern As Integer())
+        For i = 0 To felder.Length - 1
+            felder(i).BackColor = farben(nummern(i))
+            felder(i).ForeColor = If(farben(nummern(i)).GetBrightness() < 0.5, Color.White, Color.Black)
+        Next
+    End Sub
+
+    Private Sub Farbe_Click(ByVal sender As Object, ByVal e As EventArgs)
+        ParaColor.Color = CType(sender, TextBox).BackColor
+        If ParaColor.ShowDialog(Me) = DialogResult.OK Then Farben({CType(sender, TextBox)}, {ParaColor.Color}, {0})
+    End Sub
+
+    Private Sub StandardAspekte_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StandardAspekte.Click
+        Farben(AspektFelder(), Horoskopzeichnung.StandardAspektFarben(), Enumerable.Range(0, 9).ToArray())
+    End Sub
+
+    Private Sub StandardPlaneten_Click(ByVal sender As Object, ByVal e As EventArgs) Handles StandardPlaneten.Click
+        Farben(PlanetenFelder(), Horoskopzeichnung.StandardPlanetenFarben(), PlanetenNummern)
+    End Sub
+
+    ''' <summary>
+    ''' Takes the place (an unknown one is refused and the stored one stays), the node, Lilith and
+    ''' the colours, stores them and redraws the open chart windows.
+    ''' </summary>
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
+        Ortskatalog.Suche(AktOrt.Text, AktLand.Text, ORT_ID)
+        AktOrtID = ORT_ID.Text
+        ChartData.WahrerKnoten = rbTooltipTrueNode.Checked
+        ChartData.WahreLilith = CTrueLilith.Checked
+        Dim felder = AspektFelder()
+        For k = 0 To 8
+            Horoskopzeichnung.AspektFarben(k) = felder(k).BackColor
+        Next
+        felder = PlanetenFelder()
+        For i = 0 To felder.Length - 1
+            Horoskopzeichnung.PlanetenFarben(PlanetenNummern(i)) = felder(i).BackColor
+        Next
+        Speichern()
+        If fHoroskop IsNot Nothing Then fHoroskop.Neuzeichnen()
+        Close()
+    End Sub
+
 End Class

@@ -3,7 +3,7 @@ Partial Public Class frmRadix
 
     Private Sub RefreshRadix(ByVal e As Object, ByVal l As System.EventArgs)
         If _radixActive Then
-            Ort(OrtID.Text)
+            Ort(placeIdLabel.Text)
             _isRedrawing = True
             Zeichnung()
             _isRedrawing = False

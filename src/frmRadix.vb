@@ -300,4 +300,66 @@ Partial Public Class frmRadix
     Private _stateFlag15 As Boolean
 #End Region
 
+    ''' <summary>The chart cast in the window, and its aspects.</summary>
+    Public Horoskop As Astrology.Chart.ChartData
+    Public Radixaspekttabelle(22, 22) As Single
+    Private _ort As Ortsdaten
+
+    Private Sub kc3q7XLNMf()
+        Me._components = New System.ComponentModel.Container()
+        Me.firstPictureBox = New System.Windows.Forms.PictureBox()
+        Me.secondDataListView = New System.Windows.Forms.ListView()
+        Me.aspectsTreeView = New System.Windows.Forms.TreeView()
+        Me.placeIdLabel = New System.Windows.Forms.Label()
+        Me.placeNameLabel = New System.Windows.Forms.Label()
+        Me.countryLabel = New System.Windows.Forms.Label()
+        Me.timeZoneLabel = New System.Windows.Forms.Label()
+        Me.deltaGmtLabel = New System.Windows.Forms.Label()
+        Me.zoneOwLabel = New System.Windows.Forms.Label()
+        Me.SuspendLayout()
+        Me.firstPictureBox.SetBounds(0, 0, 560, 560)
+        Me.firstPictureBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.placeNameLabel.SetBounds(570, 8, 180, 18)
+        Me.countryLabel.SetBounds(570, 28, 180, 18)
+        Me.placeIdLabel.SetBounds(760, 8, 80, 18)
+        Me.timeZoneLabel.SetBounds(570, 48, 70, 18)
+        Me.deltaGmtLabel.SetBounds(650, 48, 50, 18)
+        Me.zoneOwLabel.SetBounds(710, 48, 40, 18)
+        Me.secondDataListView.SetBounds(570, 72, 290, 300)
+        Me.aspectsTreeView.SetBounds(570, 380, 290, 180)
+        For Each c As Control In New Control() {Me.placeNameLabel, Me.countryLabel, Me.placeIdLabel, Me.timeZoneLabel, Me.deltaGmtLabel, Me.zoneOwLabel, Me.secondDataListView, Me.aspectsTreeView}
+            c.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+            Me.Controls.Add(c)
+        Next
+        Me.aspectsTreeView.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.Controls.Add(Me.firstPictureBox)
+        Me.ClientSize = New System.Drawing.Size(870, 560)
+        Me.Name = "frmRadix"
+        Me.Text = "Radix"
+        Me.ResumeLayout(False)
+        Me.placeIdLabel.Text = fHoroskop.OrtID(1)
+        ' Resize lädt den Ort neu und zeichnet neu; Closing setzt Menü und Knopf zurück.
+        AddHandler Me.Resize, AddressOf RefreshRadix
+        AddHandler Me.Closing, AddressOf OnRadixClosing
+        _radixActive = True
+        RefreshRadix(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Fills the place labels from the catalog and sets the place the chart is cast for.</summary>
+    Public Sub Ort(ByVal id As String)
+        _ort = Ortskatalog.NachID(id)
+        placeIdLabel.Text = _ort.ID
+        placeNameLabel.Text = _ort.Name
+        countryLabel.Text = _ort.Land
+        timeZoneLabel.Text = _ort.Zeitzone
+        deltaGmtLabel.Text = _ort.DeltaGMT.ToString()
+        zoneOwLabel.Text = _ort.Zone_OW
+    End Sub
+
+    ''' <summary>Computes person 1's chart at the place and draws it with its positions and aspects.</summary>
+    Public Sub Zeichnung()
+        Horoskop = fHoroskop.Horoskop(1, _ort)
+        Horoskopfenster.Zeigen(Horoskop, Radixaspekttabelle, firstPictureBox, secondDataListView, aspectsTreeView)
+    End Sub
+
 End Class

@@ -204,4 +204,140 @@ Partial Public Class frmSolar
     ''' </summary>
     Public plRueck As Boolean
     Public nextReturn As System.DateTime
+
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.ListViewDaten = New System.Windows.Forms.ListView()
+        Me.TreeAspekte = New System.Windows.Forms.TreeView()
+        Me.lblJahrMonat = New System.Windows.Forms.Label()
+        Me.cbSolarjahr = New System.Windows.Forms.ComboBox()
+        Me.lblvonbis = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Ort = New System.Windows.Forms.Label()
+        Me.Land = New System.Windows.Forms.Label()
+        Me.Zeitzone = New System.Windows.Forms.Label()
+        Me.DeltaGMT = New System.Windows.Forms.Label()
+        Me.Zone_OW = New System.Windows.Forms.Label()
+        Me.OrtID = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.cbSolarOrt = New System.Windows.Forms.Label()
+        Me.cbSolarLand = New System.Windows.Forms.Label()
+        Me.OrtID2 = New System.Windows.Forms.Label()
+        Me.pbOrtsuchen = New System.Windows.Forms.Button()
+        Me.Panel2 = New System.Windows.Forms.Panel()
+        Me.rbRadixAussen = New System.Windows.Forms.RadioButton()
+        Me.rbRadixInnen = New System.Windows.Forms.RadioButton()
+        Me.rbRadixAus = New System.Windows.Forms.RadioButton()
+        Me.SuspendLayout()
+        Me.PictureBox1.SetBounds(0, 0, 560, 560)
+        Me.PictureBox1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.lblJahrMonat.SetBounds(570, 10, 50, 18)
+        Me.lblJahrMonat.Text = "Jahr"
+        Me.cbSolarjahr.SetBounds(620, 6, 80, 22)
+        Me.cbSolarjahr.DropDownStyle = ComboBoxStyle.DropDownList
+        For jahr = 1900 To 2100
+            Me.cbSolarjahr.Items.Add(jahr)
+        Next
+        Me.cbSolarjahr.SelectedItem = Date.Now.Year
+        Me.lblvonbis.SetBounds(570, 32, 280, 36)
+        Me.Label2.SetBounds(570, 74, 80, 18)
+        Me.Label2.Text = "Geburtsort"
+        Me.Ort.SetBounds(650, 74, 120, 18)
+        Me.Land.SetBounds(770, 74, 80, 18)
+        Me.Zeitzone.SetBounds(650, 94, 50, 18)
+        Me.DeltaGMT.SetBounds(700, 94, 40, 18)
+        Me.Zone_OW.SetBounds(740, 94, 30, 18)
+        Me.OrtID.SetBounds(770, 94, 40, 18)
+        Me.Label6.SetBounds(570, 118, 80, 18)
+        Me.Label6.Text = "Solarort"
+        Me.cbSolarOrt.SetBounds(650, 118, 120, 18)
+        Me.cbSolarLand.SetBounds(770, 118, 80, 18)
+        Me.OrtID2.SetBounds(770, 138, 40, 18)
+        Me.pbOrtsuchen.SetBounds(650, 138, 110, 24)
+        Me.pbOrtsuchen.Text = "Ort suchen..."
+        Me.Panel2.SetBounds(570, 168, 280, 24)
+        Me.rbRadixAussen.SetBounds(0, 0, 95, 22)
+        Me.rbRadixAussen.Text = "Radix außen"
+        Me.rbRadixAussen.Checked = True
+        Me.rbRadixInnen.SetBounds(95, 0, 95, 22)
+        Me.rbRadixInnen.Text = "Radix innen"
+        Me.rbRadixAus.SetBounds(190, 0, 90, 22)
+        Me.rbRadixAus.Text = "ohne Radix"
+        Me.Panel2.Controls.AddRange(New Control() {Me.rbRadixAussen, Me.rbRadixInnen, Me.rbRadixAus})
+        Me.ListViewDaten.SetBounds(570, 196, 280, 200)
+        Me.TreeAspekte.SetBounds(570, 400, 280, 160)
+        For Each c As Control In New Control() {Me.lblJahrMonat, Me.cbSolarjahr, Me.lblvonbis, Me.Label2, Me.Ort, Me.Land, Me.Zeitzone, Me.DeltaGMT, Me.Zone_OW, Me.OrtID,
+                                                 Me.Label6, Me.cbSolarOrt, Me.cbSolarLand, Me.OrtID2, Me.pbOrtsuchen, Me.Panel2, Me.ListViewDaten, Me.TreeAspekte}
+            c.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+            Me.Controls.Add(c)
+        Next
+        Me.Controls.Add(Me.PictureBox1)
+        Me.ClientSize = New System.Drawing.Size(860, 560)
+        Me.Name = "frmSolar"
+        Me.Text = "Solar"
+        Me.ResumeLayout(False)
+        Dim geburtsort = Ortskatalog.NachID(fHoroskop.OrtID(1))
+        Ort.Text = geburtsort.Name
+        Land.Text = geburtsort.Land
+        Zeitzone.Text = geburtsort.Zeitzone
+        DeltaGMT.Text = geburtsort.DeltaGMT.ToString()
+        Zone_OW.Text = geburtsort.Zone_OW
+        OrtID.Text = geburtsort.ID
+        SolarOrt(geburtsort)
+        IsChartReady = True
+        Zeichnung()
+    End Sub
+
+    ''' <summary>
+    ''' The solar return of the chosen year, kept in soldatum (UT) with the following one in
+    ''' nextReturn, cast at the place of the return, with the birth chart's planets on a ring.
+    ''' </summary>
+    Public Sub Zeichnung()
+        Dim radix = fHoroskop.Horoskop(1)
+        soldatum = Rueckkehr(radix, CInt(cbSolarjahr.SelectedItem))
+        nextReturn = Rueckkehr(radix, CInt(cbSolarjahr.SelectedItem) + 1)
+        lblvonbis.Text = soldatum.ToString("dd.MM.yyyy HH:mm:ss") & " UT bis" & vbCrLf & nextReturn.ToString("dd.MM.yyyy HH:mm:ss") & " UT"
+        Dim o = Ortskatalog.NachID(OrtID2.Text)
+        Dim solar As New Astrology.Chart.ChartData(Astrology.Chart.ChartData.JulTag(soldatum), o.Breite, o.Laenge)
+        Horoskopfenster.Zeigen(solar, Solaraspekttabelle, PictureBox1, ListViewDaten, TreeAspekte, If(rbRadixAus.Checked, Nothing, radix.Planet), rbRadixInnen.Checked)
+    End Sub
+
+    ''' <summary>The moment in a year when the Sun comes back to the natal Sun's longitude.</summary>
+    Private Function Rueckkehr(ByVal radix As Astrology.Chart.ChartData, ByVal jahr As Integer) As Date
+        Dim geburt = Astrology.Chart.ChartData.Datum(radix.JD)
+        Dim jd = Astrology.Chart.ChartData.JulTag(New Date(jahr, geburt.Month, Math.Min(geburt.Day, Date.DaysInMonth(jahr, geburt.Month)), 12, 0, 0))
+        For schritt = 1 To 50
+            Dim abstand = Astrology.Chart.ChartData.Norm(radix.Planet(0) - Astrology.Chart.ChartData.Position(jd, 0) + 180) - 180
+            jd += abstand / 0.9856
+            If Math.Abs(abstand) < 0.0000001 Then Exit For
+        Next
+        Return Astrology.Chart.ChartData.Datum(jd)
+    End Function
+
+    Private Sub SolarOrt(ByVal o As Ortsdaten)
+        cbSolarOrt.Text = o.Name
+        cbSolarLand.Text = o.Land
+        OrtID2.Text = o.ID
+    End Sub
+
+    ''' <summary>Takes a place typed as "Ort, Land" as the place of the return; an unknown one is refused.</summary>
+    Public Sub SolarOrtSuchen(ByVal eingabe As String)
+        Dim teile = (eingabe & ",").Split(","c)
+        Dim o = Ortskatalog.Suche(teile(0), teile(1), OrtID2)
+        If o IsNot Nothing Then
+            SolarOrt(o)
+            Zeichnung()
+        End If
+    End Sub
+
+    Private Sub pbOrtsuchen_Click(ByVal sender As Object, ByVal e As EventArgs) Handles pbOrtsuchen.Click
+        Dim eingabe = InputBox("Ort, Land", "Solarort", cbSolarOrt.Text & ", " & cbSolarLand.Text)
+        If eingabe <> "" Then SolarOrtSuchen(eingabe)
+    End Sub
+
+    Private Sub Neu_Zeichnen(ByVal sender As Object, ByVal e As EventArgs) Handles cbSolarjahr.SelectedIndexChanged, rbRadixAussen.CheckedChanged, rbRadixInnen.CheckedChanged, rbRadixAus.CheckedChanged, Me.Resize
+        If IsChartReady AndAlso (TypeOf sender IsNot RadioButton OrElse CType(sender, RadioButton).Checked) Then Zeichnung()
+    End Sub
+
 End Class

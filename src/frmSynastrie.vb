@@ -28,4 +28,39 @@ Partial Public Class frmSynastrie
             InitializeComponent()
     End Sub
 
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ListView1 As System.Windows.Forms.ListView
+
+    Private Sub InitializeComponent()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.ListView1 = New System.Windows.Forms.ListView()
+        Me.SuspendLayout()
+        Me.PictureBox1.SetBounds(0, 0, 560, 560)
+        Me.PictureBox1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.ListView1.SetBounds(570, 8, 260, 552)
+        Me.ListView1.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.Controls.Add(Me.PictureBox1)
+        Me.Controls.Add(Me.ListView1)
+        Me.ClientSize = New System.Drawing.Size(840, 560)
+        Me.Name = "frmSynastrie"
+        Me.Text = "Synastrie"
+        Me.ResumeLayout(False)
+        ' Resize verlangt eine neue Zeichnung; Closing setzt Menü und Knopf zurück.
+        AddHandler Me.Resize, AddressOf OnDrawRequested
+        AddHandler Me.Closing, AddressOf HandleFormClosing
+        _synastrieActive = True
+        Zeichnung()
+    End Sub
+
+    ''' <summary>
+    ''' Person 1's chart with its houses inside, person 2's planets on the outer ring, and the
+    ''' aspects between person 1's planet i and person 2's planet j.
+    ''' </summary>
+    Public Sub Zeichnung()
+        Dim innen = fHoroskop.Horoskop(1), aussen = fHoroskop.Horoskop(2)
+        Astrology.Chart.ChartData.Aspekttabelle(innen.Planet, aussen.Planet, Synastrieaspekttabelle)
+        Astrology.Chart.Horoskopzeichnung.Zeichne(PictureBox1, innen, Synastrieaspekttabelle, aussen.Planet)
+        Astrology.Chart.Horoskopzeichnung.Aspekte(ListView1, Synastrieaspekttabelle)
+    End Sub
+
 End Class

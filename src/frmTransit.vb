@@ -114,4 +114,125 @@ Partial Public Class frmTransit
             MyBase.Dispose(disposing)
         End Try
     End Sub
+
+    ''' <summary>Each transit of the period, e.g. "Saturn Quadrat Sonne", with the days on which it is in orb.</summary>
+    Public Transite As Dictionary(Of String, List(Of Date))
+    Private _beginn As Date
+    Private _tage As Integer
+
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.Panel1 = New System.Windows.Forms.Panel()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.cbJahr = New System.Windows.Forms.ComboBox()
+        Me.cbMonat = New System.Windows.Forms.ComboBox()
+        Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.RadioButton2 = New System.Windows.Forms.RadioButton()
+        Me.ProgressBar1 = New System.Windows.Forms.ProgressBar()
+        Me.Zeitzone = New System.Windows.Forms.TextBox()
+        Me.DeltaGMT = New System.Windows.Forms.TextBox()
+        Me.Zone_OW = New System.Windows.Forms.TextBox()
+        Me.SuspendLayout()
+        Me.Label1.SetBounds(8, 10, 60, 18)
+        Me.Label1.Text = "Zeitraum"
+        Me.cbMonat.SetBounds(70, 6, 110, 22)
+        Me.cbMonat.DropDownStyle = ComboBoxStyle.DropDownList
+        Me.cbMonat.Items.AddRange(System.Globalization.CultureInfo.GetCultureInfo("de-DE").DateTimeFormat.MonthNames.Take(12).ToArray())
+        Me.cbMonat.SelectedIndex = Date.Now.Month - 1
+        Me.cbJahr.SetBounds(186, 6, 70, 22)
+        Me.cbJahr.DropDownStyle = ComboBoxStyle.DropDownList
+        For jahr = 1900 To 2100
+            Me.cbJahr.Items.Add(jahr)
+        Next
+        Me.cbJahr.SelectedItem = Date.Now.Year
+        Me.RadioButton1.SetBounds(266, 6, 70, 22)
+        Me.RadioButton1.Text = "Monat"
+        Me.RadioButton1.Checked = True
+        Me.RadioButton2.SetBounds(336, 6, 60, 22)
+        Me.RadioButton2.Text = "Jahr"
+        Me.ProgressBar1.SetBounds(400, 8, 150, 18)
+        Me.Zeitzone.SetBounds(560, 6, 60, 22)
+        Me.DeltaGMT.SetBounds(624, 6, 40, 22)
+        Me.Zone_OW.SetBounds(668, 6, 30, 22)
+        Me.Panel1.SetBounds(0, 34, 900, 526)
+        Me.Panel1.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.Panel1.AutoScroll = True
+        Me.Panel1.Controls.Add(Me.PictureBox1)
+        Me.Controls.AddRange(New Control() {Me.Label1, Me.cbMonat, Me.cbJahr, Me.RadioButton1, Me.RadioButton2, Me.ProgressBar1, Me.Zeitzone, Me.DeltaGMT, Me.Zone_OW, Me.Panel1})
+        Me.ClientSize = New System.Drawing.Size(900, 560)
+        Me.Name = "frmTransit"
+        Me.Text = "Transit"
+        Me.ResumeLayout(False)
+    End Sub
+
+    Private Sub frmTransit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        Dim geburtsort = vbsweph.Ortskatalog.NachID(fHoroskop.OrtID(1))
+        Zeitzone.Text = geburtsort.Zeitzone
+        DeltaGMT.Text = geburtsort.DeltaGMT.ToString()
+        Zone_OW.Text = geburtsort.Zone_OW
+        blnLoaded = True
+        Zeichnung()
+    End Sub
+
+    Private Sub Zeitraum_Changed(ByVal sender As Object, ByVal e As EventArgs) Handles cbJahr.SelectedIndexChanged, cbMonat.SelectedIndexChanged, RadioButton1.CheckedChanged
+        If blnLoaded Then Zeichnung()
+    End Sub
+
+    ''' <summary>
+    ''' For each day of the month or year, the aspects within 1° that Sun to Pluto make to person
+    ''' 1's natal planets; one row per transit with a bar over its days.
+    ''' </summary>
+    Public Sub Zeichnung()
+        Dim radix = fHoroskop.Horoskop(1)
+        _beginn = New Date(CInt(cbJahr.SelectedItem), If(RadioButton1.Checked, cbMonat.SelectedIndex + 1, 1), 1)
+        _tage = (If(RadioButton1.Checked, _beginn.AddMonths(1), _beginn.AddYears(1)) - _beginn).Days
+        Transite = New Dictionary(Of String, List(Of Date))
+        ProgressBar1.Maximum = _tage
+        For tagNr = 0 To _tage - 1
+            Dim jd = Astrology.Chart.ChartData.JulTag(_beginn.AddDays(tagNr).AddHours(12))
+            For planet = 0 To 9
+                Dim laenge = Astrology.Chart.ChartData.Position(jd, planet)
+                For Each n In Astrology.Chart.ChartData.Nummern
+                    Dim aspekt = Astrology.Chart.ChartData.Aspekt(laenge, radix.Planet(n), 1)
+                    If aspekt >= 0 Then
+                        Dim name = Astrology.Chart.ChartData.Namen(planet) & " " & Astrology.Chart.ChartData.Aspektnamen(Array.IndexOf(Astrology.Chart.ChartData.Aspektwinkel, CInt(aspekt))) & " " & Astrology.Chart.ChartData.Namen(n)
+                        If Not Transite.ContainsKey(name) Then Transite(name) = New List(Of Date)
+                        Transite(name).Add(_beginn.AddDays(tagNr))
+                    End If
+                Next
+            Next
+            ProgressBar1.Value = tagNr + 1
+        Next
+        Balken()
+    End Sub
+
+    Private Sub Balken()
+        Const links As Integer = 190, zeile As Integer = 16
+        Dim breite = Math.Max(Panel1.ClientSize.Width - 20, links + _tage * 2)
+        Dim tagBreite = (breite - links) / _tage
+        Dim bmp As New Bitmap(breite, zeile * (Transite.Count + 1) + 4)
+        Using g = Graphics.FromImage(bmp), schrift As New Font("Sans Serif", 8)
+            g.Clear(Color.White)
+            For tagNr = 0 To _tage - 1
+                Dim datum = _beginn.AddDays(tagNr)
+                If RadioButton1.Checked OrElse datum.Day = 1 Then
+                    g.DrawString(If(RadioButton1.Checked, datum.Day, datum.Month).ToString(), schrift, Brushes.Black, CSng(links + tagNr * tagBreite), 0)
+                    g.DrawLine(Pens.LightGray, CSng(links + tagNr * tagBreite), zeile, CSng(links + tagNr * tagBreite), bmp.Height)
+                End If
+            Next
+            Dim reihe = 1
+            For Each transit In Transite
+                g.DrawString(transit.Key, schrift, Brushes.Black, 2, reihe * zeile + 1)
+                For Each datum In transit.Value
+                    g.FillRectangle(Brushes.SteelBlue, CSng(links + (datum - _beginn).Days * tagBreite), reihe * zeile + 3, CSng(Math.Max(tagBreite, 1)), zeile - 6)
+                Next
+                reihe += 1
+            Next
+        End Using
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+        PictureBox1.Size = bmp.Size
+        PictureBox1.Image = bmp
+    End Sub
+
 End Class
