@@ -28,6 +28,14 @@ Public Module Horoskopfenster
         AddHandler ortswahl.SelectionChangeCommitted, Sub() ortID.Text = CType(ortswahl.SelectedItem, Ortsdaten).ID
     End Sub
 
+    ''' <summary>Reads a place of the catalog into the window: its name, and the choice of place.</summary>
+    Public Function OrtLesen(ByVal id As String, ByVal ortsname As Label, ByVal ortswahl As ComboBox) As Ortsdaten
+        Dim ort = Ortskatalog.NachID(id)
+        ortsname.Text = ort.ToString()
+        ortswahl.SelectedItem = ort
+        Return ort
+    End Function
+
     ''' <summary>Fills the chart's aspect table, draws its wheel and lists its positions and aspects.</summary>
     Public Sub Zeigen(ByVal chart As ChartData, ByVal tabelle As Single(,), ByVal bild As PictureBox, ByVal positionen As ListView,
                       Optional ByVal aspekte As Control = Nothing, Optional ByVal zweiter As Double() = Nothing, Optional ByVal zweiterInnen As Boolean = False)

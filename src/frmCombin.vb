@@ -61,9 +61,7 @@ Partial Public Class frmCombin
 
     ''' <summary>Reads a place of the catalog into the window.</summary>
     Public Sub SetOrt(ByVal id As String)
-        _ortsdaten = Ortskatalog.NachID(id)
-        Ort.Text = _ortsdaten.Name & ", " & _ortsdaten.Land
-        cbOrt.SelectedItem = _ortsdaten
+        _ortsdaten = Horoskopfenster.OrtLesen(id, Ort, cbOrt)
     End Sub
 
     ''' <summary>The chart of the moment halfway between the two births (in UT) at the place.</summary>

@@ -53,9 +53,7 @@ Partial Public Class frmComposit
 
         ''' <summary>Reads a place of the catalog into the window.</summary>
         Public Sub comboRead(ByVal id As String)
-            _ortsdaten = Ortskatalog.NachID(id)
-            Ort.Text = _ortsdaten.Name & ", " & _ortsdaten.Land
-            cbOrt.SelectedItem = _ortsdaten
+            _ortsdaten = Horoskopfenster.OrtLesen(id, Ort, cbOrt)
         End Sub
 
         ''' <summary>

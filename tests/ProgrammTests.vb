@@ -44,6 +44,16 @@ Public Class ProgrammTests
         End With
     End Sub
 
+    ''' <summary>Closes a chart window: its menu item and button are reset and the data window unlinks it.</summary>
+    Private Shared Sub Geschlossen(ByVal fenster As Form, ByVal menue As MenuItem, ByVal knopf As ToolBarButton, ByVal verknuepft As Func(Of Form))
+        fenster.Close()
+        Assert.False(menue.Checked)
+        Assert.True(menue.Enabled)
+        Assert.False(knopf.Pushed)
+        Assert.True(knopf.Enabled)
+        Assert.Null(verknuepft())
+    End Sub
+
     Private Shared Function Sonne(ByVal ut As Date) As Double
         Return ChartData.Position(ChartData.JulTag(ut), 0)
     End Function
@@ -74,19 +84,16 @@ Public Class ProgrammTests
         Person(1, New Date(2000, 1, 1, 12, 0, 0), "New York", "USA")
         Assert.Equal("15", radix.placeIdLabel.Text)
         Assert.Equal(ChartData.JulTag(New Date(2000, 1, 1, 17, 0, 0)), radix.Horoskop.JD, 6)
-        radix.Close()
-        Assert.False(_main.mnuRadix.Checked)
-        Assert.True(_main.mnuRadix.Enabled)
-        Assert.False(_main.tbRadix.Pushed)
-        Assert.Null(Daten.fRadix)
+        Geschlossen(radix, _main.mnuRadix, _main.tbRadix, Function() Daten.fRadix)
     End Sub
 
     <Fact>
     Public Sub Aspekt_InnerhalbUndAusserhalbDesOrbis()
         Assert.Equal(90.0F, ChartData.Aspekt(10, 106))
         Assert.Equal(-1.0F, ChartData.Aspekt(10, 106.5))
-        Assert.Equal(180.0F, ChartData.Aspekt(355, 183))
-        Assert.Equal(2.0F, ChartData.Aspekt(0, 0, 1) + 2)
+        Assert.Equal(180.0F, ChartData.Aspekt(355, 178))
+        Assert.Equal(0.0F, ChartData.Aspekt(0, 1.5))
+        Assert.Equal(-1.0F, ChartData.Aspekt(0, 1.5, 1))
     End Sub
 
     <Fact>
@@ -108,30 +115,24 @@ Public Class ProgrammTests
         Dim synastrie = Daten.fSynastrie
         Assert.Equal(180.0F, synastrie.Synastrieaspekttabelle(0, 0))
         Assert.Contains("Sonne Opposition Sonne", synastrie.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-        synastrie.Close()
-        Assert.False(_main.mnuSynastrie.Checked)
-        Assert.False(_main.tbSynastrie.Pushed)
-        Assert.True(_main.tbSynastrie.Enabled)
-        Assert.Null(Daten.fSynastrie)
+        Geschlossen(synastrie, _main.mnuSynastrie, _main.tbSynastrie, Function() Daten.fSynastrie)
     End Sub
 
     <Fact>
     Public Sub Composit_SonneAufDerKuerzerenMitte_OrtAendertNurHaeuser()
-        Person(2, New Date(1990, 4, 10, 12, 0, 0), "London", "England")
+        Person(1, New Date(1990, 4, 1, 12, 0, 0), "London", "England")
+        Person(2, New Date(2000, 1, 1, 12, 0, 0), "London", "England")
         _main.mnuHoroComposit.PerformClick()
         Dim composit = Daten.fComposit
-        ' 280.37° and about 20° lie 100° apart across 0° Widder: the midpoint is near 330°, not 150°.
-        Dim erwartet = ChartData.Norm((Sonne(New Date(2000, 1, 1, 12, 0, 0)) + Sonne(New Date(1990, 4, 10, 12, 0, 0)) + 360) / 2)
+        ' About 11° and 280.37° lie 91° apart across 0° Widder: the midpoint is near 326°, not 146°.
+        Dim erwartet = ChartData.Norm((Sonne(New Date(2000, 1, 1, 12, 0, 0)) + Sonne(New Date(1990, 4, 1, 12, 0, 0)) + 360) / 2)
         Assert.Equal(erwartet, composit.Horoskop.Planet(0), 6)
         Dim haus1 = composit.Horoskop.Haus(1)
         composit.OrtID.Text = "20"
         Assert.Equal("Sydney, Australien", composit.Ort.Text)
         Assert.Equal(erwartet, composit.Horoskop.Planet(0), 6)
         Assert.NotEqual(haus1, composit.Horoskop.Haus(1))
-        composit.Close()
-        Assert.False(_main.mnuHoroComposit.Checked)
-        Assert.False(_main.tbComposit.Pushed)
-        Assert.Null(Daten.fComposit)
+        Geschlossen(composit, _main.mnuHoroComposit, _main.tbComposit, Function() Daten.fComposit)
     End Sub
 
     <Fact>
@@ -145,10 +146,7 @@ Public Class ProgrammTests
         Dim haus1 = combin.Horoskop.Haus(1)
         combin.OrtID.Text = "19"
         Assert.NotEqual(haus1, combin.Horoskop.Haus(1))
-        combin.Close()
-        Assert.False(_main.mnuCombin.Checked)
-        Assert.False(_main.tbCombin.Pushed)
-        Assert.Null(Daten.fCombin)
+        Geschlossen(combin, _main.mnuCombin, _main.tbCombin, Function() Daten.fCombin)
     End Sub
 
     <Fact>
