@@ -203,6 +203,7 @@ Partial Public Class frmTransit
                 Next
             Next
             ProgressBar1.Value = tagNr + 1
+            ProgressBar1.Refresh()
         Next
         Balken()
     End Sub
