@@ -476,7 +476,6 @@ Partial Public Class frmParameter
     End Sub
 
     Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.AktOrt = New System.Windows.Forms.TextBox()
         Me.AktLand = New System.Windows.Forms.ComboBox()

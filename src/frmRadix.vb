@@ -306,7 +306,6 @@ Partial Public Class frmRadix
     Private _ort As Ortsdaten
 
     Private Sub kc3q7XLNMf()
-        Me._components = New System.ComponentModel.Container()
         Me.firstPictureBox = New System.Windows.Forms.PictureBox()
         Me.secondDataListView = New System.Windows.Forms.ListView()
         Me.aspectsTreeView = New System.Windows.Forms.TreeView()

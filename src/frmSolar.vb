@@ -206,7 +206,6 @@ Partial Public Class frmSolar
     Public nextReturn As System.DateTime
 
     Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.ListViewDaten = New System.Windows.Forms.ListView()
         Me.TreeAspekte = New System.Windows.Forms.TreeView()
