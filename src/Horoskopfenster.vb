@@ -40,7 +40,7 @@ Public Module Horoskopfenster
     Public Sub Zeigen(ByVal chart As ChartData, ByVal tabelle As Single(,), ByVal bild As PictureBox, ByVal positionen As ListView,
                       Optional ByVal aspekte As Control = Nothing, Optional ByVal zweiter As Double() = Nothing, Optional ByVal zweiterInnen As Boolean = False)
         ChartData.Aspekttabelle(chart.Planet, chart.Planet, tabelle)
-        Horoskopzeichnung.Zeichne(bild, chart, tabelle, zweiter, zweiterInnen)
+        Horoskopzeichnung.Zeichne(bild, chart, tabelle, zweiter, zweiterInnen, False)
         Horoskopzeichnung.Positionen(positionen, chart)
         If aspekte IsNot Nothing Then Horoskopzeichnung.Aspekte(aspekte, tabelle)
     End Sub

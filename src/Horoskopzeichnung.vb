@@ -30,10 +30,12 @@ Namespace Global.Astrology.Chart
         ''' Draws the wheel of a chart into a picture box: its signs, houses (AC at the left) and
         ''' planets; a second ring of planets outside (or inside, with zweiterInnen) where one is
         ''' given; and lines for the aspects of the table, from the chart's planet i to planet j of
-        ''' the second ring where there is one, else of the chart itself.
+        ''' the second ring where there is one and the table holds their aspects, else of the chart
+        ''' itself.
         ''' </summary>
         Public Shared Sub Zeichne(ByVal bild As PictureBox, ByVal chart As ChartData, ByVal tabelle As Single(,),
-                                  Optional ByVal zweiter As Double() = Nothing, Optional ByVal zweiterInnen As Boolean = False)
+                                  Optional ByVal zweiter As Double() = Nothing, Optional ByVal zweiterInnen As Boolean = False,
+                                  Optional ByVal aspekteZumZweiten As Boolean = True)
             Dim groesse = New Size(Math.Max(bild.ClientSize.Width, 100), Math.Max(bild.ClientSize.Height, 100))
             Dim bmp As New Bitmap(groesse.Width, groesse.Height)
             Dim r = Math.Min(groesse.Width, groesse.Height) / 2.0F - 8
@@ -65,7 +67,7 @@ Namespace Global.Astrology.Chart
                 If zweiter IsNot Nothing Then
                     If zweiterInnen Then Planeten(g, schrift, format, punkt, zweiter, 0.55, 0.48) Else Planeten(g, schrift, format, punkt, zweiter, 0.86, 0.94)
                 End If
-                Dim ziel = If(zweiter, chart.Planet)
+                Dim ziel = If(aspekteZumZweiten, If(zweiter, chart.Planet), chart.Planet)
                 For Each i In ChartData.Nummern
                     For Each j In ChartData.Nummern
                         Dim k = Array.IndexOf(ChartData.Aspektwinkel, CInt(tabelle(i, j)))

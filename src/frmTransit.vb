@@ -179,17 +179,17 @@ Partial Public Class frmTransit
     End Sub
 
     ''' <summary>
-    ''' For each day of the month or year, the aspects within 1° that Sun to Pluto make to person
-    ''' 1's natal planets; one row per transit with a bar over its days.
+    ''' For each day of the month or year, at noon at the birthplace, the aspects within 1° that Sun
+    ''' to Pluto make to person 1's natal planets; one row per transit with a bar over its days.
     ''' </summary>
     Public Sub Zeichnung()
-        Dim radix = fHoroskop.Horoskop(1)
+        Dim radix = fHoroskop.Horoskop(1), geburtsort = vbsweph.Ortskatalog.NachID(fHoroskop.OrtID(1))
         _beginn = New Date(CInt(cbJahr.SelectedItem), If(RadioButton1.Checked, cbMonat.SelectedIndex + 1, 1), 1)
         _tage = (If(RadioButton1.Checked, _beginn.AddMonths(1), _beginn.AddYears(1)) - _beginn).Days
         Transite = New Dictionary(Of String, List(Of Date))
         ProgressBar1.Maximum = _tage
         For tagNr = 0 To _tage - 1
-            Dim jd = Astrology.Chart.ChartData.JulTag(_beginn.AddDays(tagNr).AddHours(12))
+            Dim jd = Astrology.Chart.ChartData.JulTag(geburtsort.Weltzeit(_beginn.AddDays(tagNr).AddHours(12)))
             For planet = 0 To 9
                 Dim laenge = Astrology.Chart.ChartData.Position(jd, planet)
                 For Each n In Astrology.Chart.ChartData.Nummern

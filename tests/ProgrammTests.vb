@@ -167,6 +167,16 @@ Public Class ProgrammTests
         Assert.Equal("20", solar.OrtID2.Text)
         Assert.Equal(moment, solar.soldatum)
         Assert.NotEqual(spitze, solar.ListViewDaten.Items(13).SubItems(1).Text)
+        ' The lines inside the wheel are the solar chart's own aspects, with the radix ring or without.
+        Dim mitRadix As New Bitmap(solar.PictureBox1.Image)
+        solar.rbRadixAus.Checked = True
+        Dim ohneRadix = CType(solar.PictureBox1.Image, Bitmap)
+        Dim mx = ohneRadix.Width \ 2, my = ohneRadix.Height \ 2, rand = CInt((Math.Min(mx, my) - 8) * 0.5)
+        For x = -rand To rand Step 2
+            For y = -rand To rand Step 2
+                If x * x + y * y < rand * rand Then Assert.Equal(ohneRadix.GetPixel(mx + x, my + y).ToArgb(), mitRadix.GetPixel(mx + x, my + y).ToArgb())
+            Next
+        Next
     End Sub
 
     <Fact>
@@ -181,6 +191,16 @@ Public Class ProgrammTests
         transit.cbMonat.SelectedIndex = 6
         Assert.False(transit.Transite.ContainsKey("Sonne Konjunktion Sonne"))
         Assert.Contains(New Date(2001, 7, 2), transit.Transite("Sonne Opposition Sonne"))
+        ' The days are those of the birthplace: born in Tokio, the Moon's transits hold at noon there, 03:00 UT.
+        Person(1, New Date(2000, 1, 1, 12, 0, 0), "Tokio", "Japan")
+        transit.cbMonat.SelectedIndex = 0
+        Dim natal = Daten.Horoskop(1).Planet
+        Dim mond = transit.Transite.Where(Function(t) t.Key.StartsWith("Mond ")).ToList()
+        Assert.NotEmpty(mond)
+        For Each t In mond
+            Dim n = Array.IndexOf(ChartData.Namen, t.Key.Split(" "c)(2))
+            Assert.All(t.Value, Sub(tag) Assert.NotEqual(-1.0F, ChartData.Aspekt(ChartData.Position(ChartData.JulTag(tag.AddHours(3)), 1), natal(n), 1)))
+        Next
     End Sub
 
     <Fact>
