@@ -67,7 +67,7 @@ Namespace Global.Astrology.Chart
                 If zweiter IsNot Nothing Then
                     If zweiterInnen Then Planeten(g, schrift, format, punkt, zweiter, 0.55, 0.48) Else Planeten(g, schrift, format, punkt, zweiter, 0.86, 0.94)
                 End If
-                Dim ziel = If(aspekteZumZweiten, If(zweiter, chart.Planet), chart.Planet)
+                Dim ziel = If(aspekteZumZweiten AndAlso zweiter IsNot Nothing, zweiter, chart.Planet)
                 For Each i In ChartData.Nummern
                     For Each j In ChartData.Nummern
                         Dim k = Array.IndexOf(ChartData.Aspektwinkel, CInt(tabelle(i, j)))
