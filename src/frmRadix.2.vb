@@ -36,10 +36,10 @@ Partial Public Class frmRadix
 
 #Region "Init"
     Public Sub New(ByRef fHoros As frmHoroskopdaten)
-        ' Set before kc3q7XLNMf runs, so the reference already exists during that call.
+        ' Set before InitializeComponent runs, so the reference already exists during that call.
         fHoroskop = fHoros
 
-        kc3q7XLNMf()
+        InitializeComponent()
 
     End Sub
 #End Region

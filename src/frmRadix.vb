@@ -305,7 +305,7 @@ Partial Public Class frmRadix
     Public Radixaspekttabelle(22, 22) As Single
     Private _ort As Ortsdaten
 
-    Private Sub kc3q7XLNMf()
+    Private Sub InitializeComponent()
         Me.firstPictureBox = New System.Windows.Forms.PictureBox()
         Me.secondDataListView = New System.Windows.Forms.ListView()
         Me.aspectsTreeView = New System.Windows.Forms.TreeView()
