@@ -6,7 +6,7 @@ Partial Public Class frmCombin
 
     Private _autoRedraw As Boolean
 
-    Private Sub HandleOrtIdChanged(e As Object, l As EventArgs)
+    Private Sub HandleOrtIdChanged(sender As Object, e As EventArgs)
         If _autoRedraw Then
             SetOrt(OrtID.Text)
             ' The flag stays set for the whole redraw.
@@ -16,7 +16,7 @@ Partial Public Class frmCombin
         End If
     End Sub
 
-    Private Sub HandleFormClosing(e As Object, l As CancelEventArgs)
+    Private Sub HandleFormClosing(sender As Object, e As CancelEventArgs)
         ' Requires this window to be an MDI child of frmMain.
         Dim parent As frmMain = MdiParent
         parent.mnuCombin().Checked = False

@@ -7,8 +7,8 @@ Partial Public Class frmComposit
     Dim fZeichnen As Boolean
 
     Private Sub HandleLocationTextChanged(
-            ByVal e As Object,
-            ByVal l As System.EventArgs)
+            ByVal sender As Object,
+            ByVal e As System.EventArgs)
 
         If fZeichnen Then 'check, ob wirkl. Initialisierung abgeschlossen
             comboRead(OrtID.Text)
@@ -20,8 +20,8 @@ Partial Public Class frmComposit
     End Sub
 
     Private Sub HandleFormClosing(
-            ByVal e As Object,
-            ByVal l As System.ComponentModel.CancelEventArgs)
+            ByVal sender As Object,
+            ByVal e As System.ComponentModel.CancelEventArgs)
         ' Cleared first so location changes raised while closing no longer redraw the chart.
         fZeichnen = False
         ' Requires an frmMain MDI parent; without one the menu and toolbar reset below fails.

@@ -1,7 +1,7 @@
 Partial Public Class frmRadix
     Inherits System.Windows.Forms.Form
 
-    Private Sub RefreshRadix(ByVal e As Object, ByVal l As System.EventArgs)
+    Private Sub RefreshRadix(ByVal sender As Object, ByVal e As System.EventArgs)
         If _radixActive Then
             Ort(placeIdLabel.Text)
             _isRedrawing = True
@@ -10,7 +10,7 @@ Partial Public Class frmRadix
         End If
     End Sub
 
-    Private Sub OnRadixClosing(ByVal e As Object, ByVal l As System.ComponentModel.CancelEventArgs)
+    Private Sub OnRadixClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         ' Cleared first, so resize events raised during closing no longer reload the place or
         ' redraw.
         _radixActive = False

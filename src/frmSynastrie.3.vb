@@ -10,7 +10,7 @@ Partial Public Class frmSynastrie
     ''' <summary>
     ''' Redraws the combined synastry chart whenever a new drawing is requested.
     ''' </summary>
-    Private Sub OnDrawRequested(ByVal e As System.Object, ByVal l As EventArgs)
+    Private Sub OnDrawRequested(ByVal sender As System.Object, ByVal e As EventArgs)
 
         Zeichnung()
 
