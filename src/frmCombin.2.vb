@@ -1,6 +1,5 @@
 Imports System.ComponentModel
 
-#Disable Warning BC42105 ' Funktion erreicht nicht für alle Codepfade einen Wert
 Partial Public Class frmCombin
     Inherits System.Windows.Forms.Form
 
@@ -19,10 +18,10 @@ Partial Public Class frmCombin
     Private Sub HandleFormClosing(sender As Object, e As CancelEventArgs)
         ' Requires this window to be an MDI child of frmMain.
         Dim parent As frmMain = MdiParent
-        parent.mnuCombin().Checked = False
+        parent.mnuCombin.Checked = False
         parent.tbCombin.Pushed = False
         parent.tbCombin.Enabled = True
-        parent.mnuCombin().Enabled = True
+        parent.mnuCombin.Enabled = True
         ' The data window may not be linked; clearing its back reference stops it using this
         ' closed window.
         If Not fHoroskop Is Nothing Then
@@ -31,4 +30,3 @@ Partial Public Class frmCombin
     End Sub
 
 End Class
-#Enable Warning BC42105 ' Funktion erreicht nicht für alle Codepfade einen Wert

@@ -1,13 +1,11 @@
 Imports System.ComponentModel
 Imports System.Data.OleDb
-Imports System.Runtime.CompilerServices
 
 Partial Public Class frmSynastrie
     Inherits System.Windows.Forms.Form
 
     Dim _synastrieActive As Boolean
 
-    <MethodImpl(MethodImplOptions.NoInlining)>
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As CancelEventArgs)
         _synastrieActive = False
         ' Throws unless this form is an MDI child of frmMain.

@@ -22,7 +22,6 @@ Partial Public Class frmSynastrie
     Private _initialized As Boolean = True
 
 
-    <System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.NoInlining)>
     Public Sub New(ByRef fHoros As frmHoroskopdaten)
             fHoroskop = fHoros
             InitializeComponent()
