@@ -78,8 +78,8 @@ Namespace Global.Astrology.Chart
         ''' <summary>The ecliptic longitude of a planet number of this chart's index.</summary>
         Public Shared Function Position(ByVal jdUT As Double, ByVal nummer As Integer) As Double
             Dim ipl = nummer
-            If nummer = 10 AndAlso WahrerKnoten Then ipl = SE_TRUE_NODE
-            If nummer = 12 AndAlso WahreLilith Then ipl = SE_OSCU_APOG
+            If nummer = SE_MEAN_NODE AndAlso WahrerKnoten Then ipl = SE_TRUE_NODE
+            If nummer = SE_MEAN_APOG AndAlso WahreLilith Then ipl = SE_OSCU_APOG
             Dim xx(5) As Double
             swe_calc_ut(jdUT, ipl, SEFLG_SWIEPH Or SEFLG_SPEED, xx, New StringBuilder(256))
             Return xx(0)
