@@ -199,7 +199,7 @@ Partial Public Class frmRadix
     ''' SelectedNode is Nothing until a node is selected, and again after the nodes are cleared.
     ''' </summary>
     Friend WithEvents aspectsTreeView As System.Windows.Forms.TreeView
-    Friend WithEvents firstPictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents chartPictureBox As System.Windows.Forms.PictureBox
     Friend WithEvents pointsListView As System.Windows.Forms.ListView
     Friend WithEvents pointsColumn60 As System.Windows.Forms.ColumnHeader
     Friend WithEvents pointsColumn57 As System.Windows.Forms.ColumnHeader
@@ -240,7 +240,7 @@ Partial Public Class frmRadix
     Friend WithEvents dataListView As System.Windows.Forms.ListView
     Friend WithEvents dataColumn6 As System.Windows.Forms.ColumnHeader
     Friend WithEvents dataColumn7 As System.Windows.Forms.ColumnHeader
-    Friend WithEvents secondDataListView As System.Windows.Forms.ListView
+    Friend WithEvents positionsListView As System.Windows.Forms.ListView
     Friend WithEvents secondDataColumn65 As System.Windows.Forms.ColumnHeader
     Friend WithEvents secondDataColumn66 As System.Windows.Forms.ColumnHeader
     Friend WithEvents secondDataColumn67 As System.Windows.Forms.ColumnHeader
@@ -306,8 +306,8 @@ Partial Public Class frmRadix
     Private _ort As Ortsdaten
 
     Private Sub InitializeComponent()
-        Me.firstPictureBox = New System.Windows.Forms.PictureBox()
-        Me.secondDataListView = New System.Windows.Forms.ListView()
+        Me.chartPictureBox = New System.Windows.Forms.PictureBox()
+        Me.positionsListView = New System.Windows.Forms.ListView()
         Me.aspectsTreeView = New System.Windows.Forms.TreeView()
         Me.placeIdLabel = New System.Windows.Forms.Label()
         Me.placeNameLabel = New System.Windows.Forms.Label()
@@ -316,22 +316,22 @@ Partial Public Class frmRadix
         Me.deltaGmtLabel = New System.Windows.Forms.Label()
         Me.zoneOwLabel = New System.Windows.Forms.Label()
         Me.SuspendLayout()
-        Me.firstPictureBox.SetBounds(0, 0, 560, 560)
-        Me.firstPictureBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
+        Me.chartPictureBox.SetBounds(0, 0, 560, 560)
+        Me.chartPictureBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
         Me.placeNameLabel.SetBounds(570, 8, 180, 18)
         Me.countryLabel.SetBounds(570, 28, 180, 18)
         Me.placeIdLabel.SetBounds(760, 8, 80, 18)
         Me.timeZoneLabel.SetBounds(570, 48, 70, 18)
         Me.deltaGmtLabel.SetBounds(650, 48, 50, 18)
         Me.zoneOwLabel.SetBounds(710, 48, 40, 18)
-        Me.secondDataListView.SetBounds(570, 72, 290, 300)
+        Me.positionsListView.SetBounds(570, 72, 290, 300)
         Me.aspectsTreeView.SetBounds(570, 380, 290, 180)
-        For Each c As Control In New Control() {Me.placeNameLabel, Me.countryLabel, Me.placeIdLabel, Me.timeZoneLabel, Me.deltaGmtLabel, Me.zoneOwLabel, Me.secondDataListView, Me.aspectsTreeView}
+        For Each c As Control In New Control() {Me.placeNameLabel, Me.countryLabel, Me.placeIdLabel, Me.timeZoneLabel, Me.deltaGmtLabel, Me.zoneOwLabel, Me.positionsListView, Me.aspectsTreeView}
             c.Anchor = AnchorStyles.Top Or AnchorStyles.Right
             Me.Controls.Add(c)
         Next
         Me.aspectsTreeView.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Right
-        Me.Controls.Add(Me.firstPictureBox)
+        Me.Controls.Add(Me.chartPictureBox)
         Me.ClientSize = New System.Drawing.Size(870, 560)
         Me.Name = "frmRadix"
         Me.Text = "Radix"
@@ -358,7 +358,7 @@ Partial Public Class frmRadix
     ''' <summary>Computes person 1's chart at the place and draws it with its positions and aspects.</summary>
     Public Sub Zeichnung()
         Horoskop = fHoroskop.Horoskop(1, _ort)
-        Horoskopfenster.Zeigen(Horoskop, Radixaspekttabelle, firstPictureBox, secondDataListView, aspectsTreeView)
+        Horoskopfenster.Zeigen(Horoskop, Radixaspekttabelle, chartPictureBox, positionsListView, aspectsTreeView)
     End Sub
 
 End Class

@@ -80,7 +80,7 @@ Public Class ProgrammTests
         Dim radix = Daten.fRadix
         Assert.True(_main.mnuRadix.Checked)
         Assert.False(_main.tbRadix.Enabled)
-        Assert.Equal("10°22' Steinbock", radix.secondDataListView.Items(0).SubItems(1).Text)
+        Assert.Equal("10°22' Steinbock", radix.positionsListView.Items(0).SubItems(1).Text)
         Person(1, New Date(2000, 1, 1, 12, 0, 0), "New York", "USA")
         Assert.Equal("15", radix.placeIdLabel.Text)
         Assert.Equal(ChartData.JulTag(New Date(2000, 1, 1, 17, 0, 0)), radix.Horoskop.JD, 6)
