@@ -18,7 +18,7 @@ Partial Public Class frmSynastrie
     ''' Built from CurDir() when the form is created, so later folder changes don't affect this
     ''' path.
     ''' </summary>
-    Private Connection As OleDbConnection = New OleDbConnection(ORDNER_TEXTE & CurDir() & DATEINAME_AUSSAGETEXTE & Astrology.Chart.ChartData.DeltaTText)
+    Private Connection As OleDbConnection = New OleDbConnection(JET_VERBINDUNG & CurDir() & ORDNER_TEXTE & Astrology.Chart.ChartData.DeltaTText)
     Private _initialized As Boolean = True
 
 
