@@ -116,12 +116,15 @@ Namespace Global.Astrology.Chart
             Dim zeilen As New List(Of String)
             For Each i In ChartData.Nummern
                 For Each j In ChartData.Nummern
-                    If tabelle(i, j) >= 0 Then
-                        zeilen.Add(ChartData.Namen(i) & " " & ChartData.Aspektnamen(Array.IndexOf(ChartData.Aspektwinkel, CInt(tabelle(i, j)))) & " " & ChartData.Namen(j))
-                    End If
+                    If tabelle(i, j) >= 0 Then zeilen.Add(Aspektzeile(i, tabelle(i, j), j))
                 Next
             Next
             Return zeilen
+        End Function
+
+        ''' <summary>One aspect as a line such as "Saturn Quadrat Sonne": planet i, the aspect of that angle, planet j.</summary>
+        Public Shared Function Aspektzeile(ByVal i As Integer, ByVal winkel As Single, ByVal j As Integer) As String
+            Return ChartData.Namen(i) & " " & ChartData.Aspektnamen(Array.IndexOf(ChartData.Aspektwinkel, CInt(winkel))) & " " & ChartData.Namen(j)
         End Function
 
         ''' <summary>Shows the aspects of a table in a tree view or a list view.</summary>

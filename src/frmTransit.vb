@@ -195,7 +195,7 @@ Partial Public Class frmTransit
                 For Each n In Astrology.Chart.ChartData.Nummern
                     Dim aspekt = Astrology.Chart.ChartData.Aspekt(laenge, radix.Planet(n), 1)
                     If aspekt >= 0 Then
-                        Dim name = Astrology.Chart.ChartData.Namen(planet) & " " & Astrology.Chart.ChartData.Aspektnamen(Array.IndexOf(Astrology.Chart.ChartData.Aspektwinkel, CInt(aspekt))) & " " & Astrology.Chart.ChartData.Namen(n)
+                        Dim name = Astrology.Chart.Horoskopzeichnung.Aspektzeile(planet, aspekt, n)
                         If Not Transite.ContainsKey(name) Then Transite(name) = New List(Of Date)
                         Transite(name).Add(_beginn.AddDays(tagNr))
                     End If
